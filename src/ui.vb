@@ -757,7 +757,8 @@ Public Class ui
     End Sub
 
     Private Sub ui_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Application.Exit()
+        ' Mono's Application.Exit closes this form again, so it is not called from there.
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
     Private Sub Xinput_Tick(sender As Object, e As EventArgs) Handles Xinput.Tick
@@ -909,10 +910,10 @@ Public Class ui
     Private Sub chk_updt_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles chk_updt.DoWork
         Try
             Using tmpua = New WebClient()
-                Using stream = tmpua.OpenRead("https://launcher-updates.example/")
+                Using stream = tmpua.OpenRead(My.Settings.update_server)
                     chk_updt.ReportProgress(0, "Checking for updates")
 
-                    Dim update_path = "https://launcher-updates.example/WiiULauncher/Latest.zcf"
+                    Dim update_path = My.Settings.update_server & "WiiULauncher/Latest.zcf"
                     Dim updatex_path = Application.StartupPath & "\update_info.zcf"
                     If IO.File.Exists(updatex_path) Then
                         IO.File.Delete(updatex_path)
@@ -933,8 +934,8 @@ Public Class ui
                     If ver_zcf > ver Then
                         chk_updt.ReportProgress(50, "Preparing for update")
 
-                        Dim updater_patch = "https://launcher-updates.example/WiiULauncher/Updater.zcf"
-                        Dim updaterx_path = Application.StartupPath & "\updater.exe"
+                        Dim updater_patch = My.Settings.update_server & "WiiULauncher/Updater.zcf"
+                        Dim updaterx_path = IO.Path.Combine(Application.StartupPath, "updater.exe") ' Process.Start takes no backslash path under Mono.
                         If IO.File.Exists(updaterx_path) Then
                             IO.File.Delete(updaterx_path)
                         End If

@@ -5,8 +5,8 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Gives each test its own application-data folder (Mono puts it under XDG_CONFIG_HOME)
-''' and games folder, and closes the forms it opened.
+''' Gives each test its own application-data folder (Mono puts it under XDG_CONFIG_HOME),
+''' games folder and update server, and closes the forms it opened.
 ''' </summary>
 Public MustInherit Class LauncherTest
     Implements IDisposable
@@ -14,11 +14,13 @@ Public MustInherit Class LauncherTest
     Protected ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "launcher-tests", Guid.NewGuid().ToString("N"))
     Protected ReadOnly AppData As String
     Protected ReadOnly Games As String
+    Protected ReadOnly Server As New UpdateServer(Path.Combine(Root, "server"))
 
     Sub New()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Root, "config"))
         AppData = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
         Games = Directory.CreateDirectory(Path.Combine(Root, "games")).FullName
+        Wii_U_Launcher.My.MySettings.Default("update_server") = Server.Url
     End Sub
 
     Protected ReadOnly Property ConfigFile As String
@@ -31,11 +33,30 @@ Public MustInherit Class LauncherTest
         File.WriteAllText(ConfigFile, String.Join(vbCrLf, lines))
     End Sub
 
-    ''' <summary>Starts as the program does, with F_launch, and waits for the library window.</summary>
+    ''' <summary>Starts as the program does, with F_launch, and returns the library window.</summary>
     Protected Function StartLauncher() As Wii_U_Launcher.ui
         ' Like My.Application: the loop ends when the main form closes, the library is open.
         Application.Run(New Wii_U_Launcher.F_launch())
         Return Application.OpenForms.OfType(Of Wii_U_Launcher.ui).Single()
+    End Function
+
+    ''' <summary>
+    ''' Copies the program to a folder of its own, with its update_server setting pointed at
+    ''' the test's server and the given config.zcf in its application data.
+    ''' </summary>
+    Protected Function CopyProgram(ParamArray config As String()) As ProcessStartInfo
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Root, "program")).FullName
+        For Each file In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
+            IO.File.Copy(file, Path.Combine(folder, Path.GetFileName(file)))
+        Next
+        Dim exe As String = Path.Combine(folder, "WiiULauncher.exe")
+        IO.File.WriteAllText(exe & ".config", IO.File.ReadAllText(exe & ".config").Replace("https://launcher-updates.example/", Server.Url))
+        Dim data As String = Path.Combine(Root, "config", "WiiULauncher", "WiiULauncher", FileVersionInfo.GetVersionInfo(exe).ProductVersion)
+        Directory.CreateDirectory(data)
+        IO.File.WriteAllText(Path.Combine(data, "config.zcf"), String.Join(vbCrLf, config))
+        Dim start As New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False, .WorkingDirectory = folder}
+        start.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(Root, "config")
+        Return start
     End Function
 
     ''' <summary>Runs the message loop until the condition holds.</summary>
@@ -49,9 +70,15 @@ Public MustInherit Class LauncherTest
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        For Each library In Application.OpenForms.OfType(Of Wii_U_Launcher.ui)()
+            Pump(Function() Not library.chk_updt.IsBusy)
+        Next
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             form.Dispose()
         Next
+        ' In here the program's folder is the test host's.
+        File.Delete(Path.Combine(Application.StartupPath, "update_info.zcf"))
+        Server.Dispose()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nothing)
         Directory.Delete(Root, True)
     End Sub

@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://launcher-updates.example/")> _
+        Public ReadOnly Property update_server() As String
+            Get
+                Return CType(Me("update_server"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
