@@ -521,7 +521,8 @@ Public Class ui
 
     End Sub
     Sub setbackimage(ByVal game_id As String, ByVal image_path As String)
-        Dim my_user As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Images" & "\" & game_id & "\"
+        ' Image.FromFile and Image.Save take no backslash path under Mono.
+        Dim my_user As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "Images", game_id) & IO.Path.DirectorySeparatorChar
         If Not Directory.Exists(my_user) Then
             Directory.CreateDirectory(my_user)
 

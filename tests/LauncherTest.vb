@@ -59,6 +59,24 @@ Public MustInherit Class LauncherTest
         Return start
     End Function
 
+    ''' <summary>Starts the library on the games folder and waits for its fade-in to end.</summary>
+    Protected Function OpenLibrary() As Wii_U_Launcher.ui
+        WriteConfig("/opt/emulator/cemu", Games)
+        Dim library = StartLauncher()
+        Pump(Function() Not library.Anim_start.Enabled)
+        Return library
+    End Function
+
+    ''' <summary>Raises the mouse event on the game icon numbered number, as the mouse would.</summary>
+    Protected Shared Sub Mouse(library As Wii_U_Launcher.ui, number As Integer, handler As String, e As EventArgs)
+        Dim icon As Control = library.Controls.Find("Game" & number, False).Single()
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(icon, {e})
+    End Sub
+
+    Protected Shared Sub Hover(library As Wii_U_Launcher.ui, number As Integer)
+        Mouse(library, number, "OnMouseHover", EventArgs.Empty)
+    End Sub
+
     ''' <summary>Runs the message loop until the condition holds.</summary>
     Protected Shared Sub Pump(condition As Func(Of Boolean), Optional seconds As Integer = 15)
         Dim deadline As Date = Date.Now.AddSeconds(seconds)
