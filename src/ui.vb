@@ -202,7 +202,7 @@ Public Class ui
                     Dim launch_fs As String = " -g " & Chr(34) & element & Chr(34) & " -f"
                     Launch_Game(launch_fs)
                 Else
-                    Dim launch_window As String = " -g " & Chr(34) & element
+                    Dim launch_window As String = " -g " & Chr(34) & element & Chr(34)
                     Launch_Game(launch_window)
 
                 End If

@@ -60,8 +60,8 @@ Public MustInherit Class LauncherTest
     End Function
 
     ''' <summary>Starts the library on the games folder and waits for its fade-in to end.</summary>
-    Protected Function OpenLibrary() As Wii_U_Launcher.ui
-        WriteConfig("/opt/emulator/cemu", Games)
+    Protected Function OpenLibrary(Optional emulator As String = "/opt/emulator/cemu") As Wii_U_Launcher.ui
+        WriteConfig(emulator, Games)
         Dim library = StartLauncher()
         Pump(Function() Not library.Anim_start.Enabled)
         Return library

@@ -1,0 +1,73 @@
+Imports System.IO
+
+Public Class LaunchTests
+    Inherits LauncherTest
+
+    Private ReadOnly Emulator As String = Path.Combine(Root, "emulator", "cemu")
+    Private ReadOnly EmulatorLog As String = Path.Combine(Root, "emulator", "cemu.log")
+
+    Sub New()
+        ' The stand-in emulator that the build bundles into stubs/cemu/bin/cemu.
+        Dim repository As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not Directory.Exists(Path.Combine(repository.FullName, "stubs"))
+            repository = repository.Parent
+        End While
+        Directory.CreateDirectory(Path.GetDirectoryName(Emulator))
+        File.Copy(Path.Combine(repository.FullName, "stubs", "cemu", "bin", "cemu"), Emulator)
+    End Sub
+
+    ''' <summary>Clicks the icon and returns the arguments the stand-in emulator was started with.</summary>
+    Private Function Launch(library As Wii_U_Launcher.ui, number As Integer) As String()
+        File.Delete(EmulatorLog)
+        Mouse(library, number, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Pump(Function() File.Exists(EmulatorLog) AndAlso File.ReadAllText(EmulatorLog).EndsWith(vbLf))
+        Return File.ReadAllLines(EmulatorLog)
+    End Function
+
+    <Theory>
+    <InlineData("fullscreen", True)>
+    <InlineData("windowed", False)>
+    Sub ClickingAGameStartsTheEmulatorWithItAndHidesTheLibrary(displayMode As String, fullscreen As Boolean)
+        AddDisc(Games, "Disc One.wud")
+        Dim game As String = AddGame(Games, "GameA", "0005000010101A00", "Game A")
+        WriteConfig(Emulator, Games, displayMode, "launch_normal")
+        Dim library = StartLauncher()
+        Pump(Function() Not library.Anim_start.Enabled)
+        Dim expected As New List(Of String) From {"-g", Path.Combine(Games, "Disc One.wud")}
+        If fullscreen Then expected.Add("-f")
+        Assert.Equal(expected, Launch(library, 1))
+        Assert.False(library.Visible)
+
+        expected(1) = Path.Combine(game, "code", "GameA.rpx")
+        Assert.Equal(expected, Launch(library, 2))
+    End Sub
+
+    <Fact>
+    Sub EndingTheEmulatorBringsTheLibraryBackAndCountsThePlayTime()
+        AddGame(Games, "GameA", "0005000010101A00", "Game A")
+        Dim library = OpenLibrary(Emulator)
+        Hover(library, 1)
+        Launch(library, 1)
+        Assert.False(library.Visible)
+        Threading.Thread.Sleep(1000)
+        KillEmulators()
+        Pump(Function() library.Visible)
+        Assert.Equal("Game Title", library.game_title_lbl.Text)
+        Assert.True(library.Xinput.Enabled)
+        Dim stats As String = Path.Combine(AppData, "Game Stats", "0005000010101A00.xml")
+        Assert.InRange(CInt(library.read_xml(stats, "Stats", "Total_Time")), 1, 60)
+        Assert.InRange(Convert.ToDateTime(library.read_xml(stats, "Stats", "Last")), Date.Now.AddMinutes(-1), Date.Now)
+    End Sub
+
+    Private Shared Sub KillEmulators()
+        For Each running In Process.GetProcessesByName("cemu")
+            running.Kill()
+            running.WaitForExit()
+        Next
+    End Sub
+
+    Public Overrides Sub Dispose()
+        KillEmulators()
+        MyBase.Dispose()
+    End Sub
+End Class
