@@ -835,7 +835,7 @@ Public Class ui
 
     End Sub
     Sub d_down()
-        If current_selected - row_games > 1 Then
+        If current_selected - row_games >= 1 Then
             current_selected -= row_games
 
             Mouse_X(current_selected)

@@ -3,25 +3,11 @@ Imports System.IO
 Public Class LaunchTests
     Inherits LauncherTest
 
-    Private ReadOnly Emulator As String = Path.Combine(Root, "emulator", "cemu")
-    Private ReadOnly EmulatorLog As String = Path.Combine(Root, "emulator", "cemu.log")
+    Private ReadOnly Emulator As String = AddEmulator()
 
-    Sub New()
-        ' The stand-in emulator that the build bundles into stubs/cemu/bin/cemu.
-        Dim repository As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not Directory.Exists(Path.Combine(repository.FullName, "stubs"))
-            repository = repository.Parent
-        End While
-        Directory.CreateDirectory(Path.GetDirectoryName(Emulator))
-        File.Copy(Path.Combine(repository.FullName, "stubs", "cemu", "bin", "cemu"), Emulator)
-    End Sub
-
-    ''' <summary>Clicks the icon and returns the arguments the stand-in emulator was started with.</summary>
     Private Function Launch(library As Wii_U_Launcher.ui, number As Integer) As String()
-        File.Delete(EmulatorLog)
         Mouse(library, number, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
-        Pump(Function() File.Exists(EmulatorLog) AndAlso File.ReadAllText(EmulatorLog).EndsWith(vbLf))
-        Return File.ReadAllLines(EmulatorLog)
+        Return EmulatorArguments()
     End Function
 
     <Theory>
@@ -57,17 +43,5 @@ Public Class LaunchTests
         Dim stats As String = Path.Combine(AppData, "Game Stats", "0005000010101A00.xml")
         Assert.InRange(CInt(library.read_xml(stats, "Stats", "Total_Time")), 1, 60)
         Assert.InRange(Convert.ToDateTime(library.read_xml(stats, "Stats", "Last")), Date.Now.AddMinutes(-1), Date.Now)
-    End Sub
-
-    Private Shared Sub KillEmulators()
-        For Each running In Process.GetProcessesByName("cemu")
-            running.Kill()
-            running.WaitForExit()
-        Next
-    End Sub
-
-    Public Overrides Sub Dispose()
-        KillEmulators()
-        MyBase.Dispose()
     End Sub
 End Class

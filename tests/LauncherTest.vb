@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports System.Threading
 
 ' The forms share one display and one set of default instances: one test at a time.
@@ -50,7 +51,8 @@ Public MustInherit Class LauncherTest
             IO.File.Copy(file, Path.Combine(folder, Path.GetFileName(file)))
         Next
         Dim exe As String = Path.Combine(folder, "WiiULauncher.exe")
-        IO.File.WriteAllText(exe & ".config", IO.File.ReadAllText(exe & ".config").Replace("https://launcher-updates.example/", Server.Url))
+        ' The update_server setting is the one value in the file.
+        IO.File.WriteAllText(exe & ".config", Regex.Replace(IO.File.ReadAllText(exe & ".config"), "<value>[^<]*</value>", "<value>" & Server.Url & "</value>"))
         Dim data As String = Path.Combine(Root, "config", "WiiULauncher", "WiiULauncher", FileVersionInfo.GetVersionInfo(exe).ProductVersion)
         Directory.CreateDirectory(data)
         IO.File.WriteAllText(Path.Combine(data, "config.zcf"), String.Join(vbCrLf, config))
@@ -77,6 +79,38 @@ Public MustInherit Class LauncherTest
         Mouse(library, number, "OnMouseHover", EventArgs.Empty)
     End Sub
 
+    Protected ReadOnly Property EmulatorLog As String
+        Get
+            Return Path.Combine(Root, "emulator", "cemu.log")
+        End Get
+    End Property
+
+    ''' <summary>Copies the stand-in emulator, which the build bundles into stubs/cemu/bin/cemu, to the test's folder.</summary>
+    Protected Function AddEmulator() As String
+        Dim repository As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not Directory.Exists(Path.Combine(repository.FullName, "stubs"))
+            repository = repository.Parent
+        End While
+        Dim emulator As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Root, "emulator")).FullName, "cemu")
+        File.Copy(Path.Combine(repository.FullName, "stubs", "cemu", "bin", "cemu"), emulator)
+        Return emulator
+    End Function
+
+    ''' <summary>Waits for the stand-in emulator to start, and returns the arguments it logged.</summary>
+    Protected Function EmulatorArguments() As String()
+        Pump(Function() File.Exists(EmulatorLog) AndAlso File.ReadAllText(EmulatorLog).EndsWith(vbLf))
+        Dim arguments As String() = File.ReadAllLines(EmulatorLog)
+        File.Delete(EmulatorLog)
+        Return arguments
+    End Function
+
+    Protected Shared Sub KillEmulators()
+        For Each running In Process.GetProcessesByName("cemu")
+            running.Kill()
+            running.WaitForExit()
+        Next
+    End Sub
+
     ''' <summary>Runs the message loop until the condition holds.</summary>
     Protected Shared Sub Pump(condition As Func(Of Boolean), Optional seconds As Integer = 15)
         Dim deadline As Date = Date.Now.AddSeconds(seconds)
@@ -88,6 +122,7 @@ Public MustInherit Class LauncherTest
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        KillEmulators()
         For Each library In Application.OpenForms.OfType(Of Wii_U_Launcher.ui)()
             Pump(Function() Not library.chk_updt.IsBusy)
         Next
