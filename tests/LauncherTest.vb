@@ -41,6 +41,9 @@ Public MustInherit Class LauncherTest
         Return Application.OpenForms.OfType(Of Wii_U_Launcher.ui).Single()
     End Function
 
+    ''' <summary>The copied program's config.zcf.</summary>
+    Protected ProgramConfig As String
+
     ''' <summary>
     ''' Copies the program to a folder of its own, with its update_server setting pointed at
     ''' the test's server and the given config.zcf in its application data.
@@ -53,9 +56,9 @@ Public MustInherit Class LauncherTest
         Dim exe As String = Path.Combine(folder, "WiiULauncher.exe")
         ' The update_server setting is the one value in the file.
         IO.File.WriteAllText(exe & ".config", Regex.Replace(IO.File.ReadAllText(exe & ".config"), "<value>[^<]*</value>", "<value>" & Server.Url & "</value>"))
-        Dim data As String = Path.Combine(Root, "config", "WiiULauncher", "WiiULauncher", FileVersionInfo.GetVersionInfo(exe).ProductVersion)
-        Directory.CreateDirectory(data)
-        IO.File.WriteAllText(Path.Combine(data, "config.zcf"), String.Join(vbCrLf, config))
+        ProgramConfig = Path.Combine(Root, "config", "WiiULauncher", "WiiULauncher", FileVersionInfo.GetVersionInfo(exe).ProductVersion, "config.zcf")
+        Directory.CreateDirectory(Path.GetDirectoryName(ProgramConfig))
+        IO.File.WriteAllText(ProgramConfig, String.Join(vbCrLf, config))
         Dim start As New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False, .WorkingDirectory = folder}
         start.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(Root, "config")
         Return start
@@ -129,6 +132,7 @@ Public MustInherit Class LauncherTest
         For Each form In Application.OpenForms.Cast(Of Form)().ToList()
             form.Dispose()
         Next
+        Application.DoEvents()
         ' In here the program's folder is the test host's.
         File.Delete(Path.Combine(Application.StartupPath, "update_info.zcf"))
         Server.Dispose()
