@@ -47,8 +47,7 @@ Public Class GamepadTests
             AddDisc(Games, "Disc " & i & ".wud")
         Next
         Dim library = OpenLibrary()
-        Dim first As Control = library.Controls.Find("Game1", False)(0)
-        Dim row As Integer = library.Controls.OfType(Of Wii_U_Launcher.WudPictureBox).Count(Function(icon) icon.Top = first.Top)
+        Dim row As Integer = FirstRow(library)
 
         File.WriteAllText(Pad, "Right")
         Wait(300)

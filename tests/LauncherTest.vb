@@ -78,6 +78,12 @@ Public MustInherit Class LauncherTest
         GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(icon, {e})
     End Sub
 
+    ''' <summary>How many icons the bottom row holds.</summary>
+    Protected Shared Function FirstRow(library As Wii_U_Launcher.ui) As Integer
+        Dim first As Control = library.Controls.Find("Game1", False)(0)
+        Return library.Controls.OfType(Of PictureBox).Count(Function(icon) icon.Name.StartsWith("Game") AndAlso icon.Top = first.Top)
+    End Function
+
     Protected Shared Sub Hover(library As Wii_U_Launcher.ui, number As Integer)
         Mouse(library, number, "OnMouseHover", EventArgs.Empty)
     End Sub

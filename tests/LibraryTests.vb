@@ -93,10 +93,9 @@ Public Class LibraryTests
             AddDisc(Games, "Disc " & i & ".wud")
         Next
         Dim library = OpenLibrary()
-        Dim first As Control = library.Controls.Find("Game1", False)(0)
-        Dim row As Integer = Icons(library).Where(Function(icon) icon.Top = first.Top).Count()
+        Dim row As Integer = FirstRow(library)
         Assert.InRange(row, 2, 11)
-        Assert.Equal(New Point(6, first.Top - 70), library.Controls.Find("Game" & (row + 1), False)(0).Location)
+        Assert.Equal(New Point(6, library.Controls.Find("Game1", False)(0).Top - 70), library.Controls.Find("Game" & (row + 1), False)(0).Location)
     End Sub
 
     <Fact>
