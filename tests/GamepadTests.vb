@@ -24,7 +24,7 @@ Public Class GamepadTests
 
     ''' <summary>The number of the game the library describes.</summary>
     Private Shared Function Selected(library As Wii_U_Launcher.ui) As Integer
-        Return CInt(library.Controls.OfType(Of PictureBox).Single(Function(icon) icon.Name.StartsWith("Game") AndAlso CStr(icon.Tag) = library.game_title_lbl.Text).Name.Substring(4))
+        Return CInt(Icons(library).Single(Function(icon) CStr(icon.Tag) = library.game_title_lbl.Text).Name.Substring(4))
     End Function
 
     <Fact>

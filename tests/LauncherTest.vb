@@ -72,16 +72,25 @@ Public MustInherit Class LauncherTest
         Return library
     End Function
 
-    ''' <summary>Raises the mouse event on the game icon numbered number, as the mouse would.</summary>
-    Protected Shared Sub Mouse(library As Wii_U_Launcher.ui, number As Integer, handler As String, e As EventArgs)
-        Dim icon As Control = library.Controls.Find("Game" & number, False).Single()
-        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(icon, {e})
+    ''' <summary>Raises the control's event through its On... method, as the mouse would.</summary>
+    Protected Shared Sub Raise(control As Control, handler As String, e As EventArgs)
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
     End Sub
+
+    ''' <summary>Raises the mouse event on the game icon numbered number.</summary>
+    Protected Shared Sub Mouse(library As Wii_U_Launcher.ui, number As Integer, handler As String, e As EventArgs)
+        Raise(library.Controls.Find("Game" & number, False).Single(), handler, e)
+    End Sub
+
+    ''' <summary>The game icons, Game1 onwards.</summary>
+    Protected Shared Function Icons(library As Wii_U_Launcher.ui) As List(Of PictureBox)
+        Return library.Controls.OfType(Of PictureBox).Where(Function(c) c.Name.StartsWith("Game")).ToList()
+    End Function
 
     ''' <summary>How many icons the bottom row holds.</summary>
     Protected Shared Function FirstRow(library As Wii_U_Launcher.ui) As Integer
         Dim first As Control = library.Controls.Find("Game1", False)(0)
-        Return library.Controls.OfType(Of PictureBox).Count(Function(icon) icon.Name.StartsWith("Game") AndAlso icon.Top = first.Top)
+        Return Icons(library).Where(Function(icon) icon.Top = first.Top).Count()
     End Function
 
     Protected Shared Sub Hover(library As Wii_U_Launcher.ui, number As Integer)

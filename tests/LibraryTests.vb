@@ -3,10 +3,6 @@ Imports System.IO
 Public Class LibraryTests
     Inherits LauncherTest
 
-    Private Shared Function Icons(library As Wii_U_Launcher.ui) As List(Of PictureBox)
-        Return library.Controls.OfType(Of PictureBox).Where(Function(c) c.Name.StartsWith("Game")).ToList()
-    End Function
-
     Private Shared Function SamePixel(image As Image, resource As Image) As Boolean
         Return CType(image, Bitmap).GetPixel(0, 0) = CType(resource, Bitmap).GetPixel(0, 0)
     End Function

@@ -9,7 +9,7 @@ Public Class SettingsTests
     Sub TheGearOpensSettingsWithTheConfig(displayMode As String, launchMode As String, fullscreenGames As Boolean, fullscreenLauncher As Boolean)
         WriteConfig("/opt/emulator/cemu", Games, displayMode, launchMode)
         Dim library = StartLauncher()
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(library.settings_pct, {EventArgs.Empty})
+        Raise(library.settings_pct, "OnClick", EventArgs.Empty)
         Dim settings = Application.OpenForms.OfType(Of Wii_U_Launcher.Settings).Single()
         Assert.Equal("/opt/emulator/cemu", settings.c_path.Text)
         Assert.Equal(Games, settings.g_dir.Text)
