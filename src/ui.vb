@@ -235,6 +235,9 @@ Public Class ui
         oBunifuElipse.ApplyElipse(cadre, 3)
         cadre.Visible = False
         Controls.Add(cadre)
+        ' Under Mono the frame's window would be created on top of the icon when shown, and the
+        ' pointer would leave the icon and hover it again: create it now, while hidden.
+        Dim cadre_handle As IntPtr = cadre.Handle
         cadre.BringToFront()
         llavero.BringToFront()
         cadre.Visible = True
@@ -474,6 +477,9 @@ Public Class ui
         oBunifuElipse.ApplyElipse(cadre, 3)
         cadre.Visible = False
         Controls.Add(cadre)
+        ' Under Mono the frame's window would be created on top of the icon when shown, and the
+        ' pointer would leave the icon and hover it again: create it now, while hidden.
+        Dim cadre_handle As IntPtr = cadre.Handle
         cadre.BringToFront()
         llavero.BringToFront()
         cadre.Visible = True

@@ -97,6 +97,29 @@ Public MustInherit Class LauncherTest
         Mouse(library, number, "OnMouseHover", EventArgs.Empty)
     End Sub
 
+    ''' <summary>Runs an X11 tool (xdotool, xprop) and returns what it printed.</summary>
+    Protected Shared Function Tool(program As String, arguments As String) As String
+        Dim start As New ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using run = Process.Start(start)
+            Dim output As String = run.StandardOutput.ReadToEnd()
+            run.WaitForExit()
+            Return output.Trim()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Rests the real pointer on the game icon numbered number, coming from outside the window,
+    ''' until its hover has shown a title, and a second more.
+    ''' </summary>
+    Protected Shared Sub RestPointer(library As Wii_U_Launcher.ui, number As Integer)
+        Dim icon As Control = library.Controls.Find("Game" & number, False).Single()
+        Dim centre As Point = icon.PointToScreen(New Point(icon.Width \ 2, icon.Height \ 2))
+        Tool("xdotool", "mousemove 0 0 sleep 0.3 mousemove " & centre.X & " " & centre.Y)
+        Pump(Function() library.game_title_lbl.Text <> "Game Title")
+        Dim later As Date = Date.Now.AddSeconds(1)
+        Pump(Function() Date.Now > later)
+    End Sub
+
     Protected ReadOnly Property EmulatorLog As String
         Get
             Return Path.Combine(Root, "emulator", "cemu.log")
@@ -141,6 +164,8 @@ Public MustInherit Class LauncherTest
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         KillEmulators()
+        ' A pointer left resting on an icon would hover the next test's library.
+        Tool("xdotool", "mousemove 0 0")
         For Each library In Application.OpenForms.OfType(Of Wii_U_Launcher.ui)()
             Pump(Function() Not library.chk_updt.IsBusy)
         Next

@@ -35,7 +35,7 @@ Public Class LibraryTests
     Sub HoveringADiscShowsItsNameAndNoInfo()
         AddDisc(Games, "Disc One.wud")
         Dim library = OpenLibrary()
-        Hover(library, 1)
+        RestPointer(library, 1)
         Assert.Equal("Disc One", library.game_title_lbl.Text)
         Assert.Equal("This type of backup does not support info extraction", library.infos_lbl.Text)
         Assert.True(SamePixel(library.Parent_panel.BackgroundImage, Wii_U_Launcher.My.Resources.Fond))
@@ -46,7 +46,7 @@ Public Class LibraryTests
     Sub HoveringAGameShowsItsBackgroundRatingAndStatsAndCachesTheImages()
         Dim game As String = AddGame(Games, "GameA", "0005000010101A00", "Game A", pegi:="16")
         Dim library = OpenLibrary()
-        Hover(library, 1)
+        RestPointer(library, 1)
         Assert.Equal("Game A", library.game_title_lbl.Text)
         Assert.Equal("Last played: Never Played" & vbCrLf & "Total time spent: 0 Hours" & vbCrLf & vbCrLf &
                      "Game ID: 0005000010101A00" & vbCrLf & "Code: WUP-P-1A00", library.infos_lbl.Text)

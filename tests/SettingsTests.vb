@@ -17,16 +17,6 @@ Public Class SettingsTests
         Assert.Equal(fullscreenLauncher, settings.fs_launcher.Checked)
     End Sub
 
-    ''' <summary>Runs an X11 tool (xdotool, xprop) and returns what it printed.</summary>
-    Private Shared Function Tool(program As String, arguments As String) As String
-        Dim start As New ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using run = Process.Start(start)
-            Dim output As String = run.StandardOutput.ReadToEnd()
-            run.WaitForExit()
-            Return output.Trim()
-        End Using
-    End Function
-
     ''' <summary>Waits for the window whose title matches, moves the pointer there (xdotool's words), and clicks.</summary>
     Private Shared Function Click(title As String, move As String) As String
         Dim window As String = ""
