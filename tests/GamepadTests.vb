@@ -10,11 +10,6 @@ Public Class GamepadTests
         Environment.SetEnvironmentVariable("GAMEPAD_STATE_FILE", Pad)
     End Sub
 
-    Private Shared Sub Wait(milliseconds As Integer)
-        Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
-        Pump(Function() Date.Now > until)
-    End Sub
-
     Private Sub Press(button As String)
         File.WriteAllText(Pad, button)
         Wait(150)

@@ -116,8 +116,7 @@ Public MustInherit Class LauncherTest
         Dim centre As Point = icon.PointToScreen(New Point(icon.Width \ 2, icon.Height \ 2))
         Tool("xdotool", "mousemove 0 0 sleep 0.3 mousemove " & centre.X & " " & centre.Y)
         Pump(Function() library.game_title_lbl.Text <> "Game Title")
-        Dim later As Date = Date.Now.AddSeconds(1)
-        Pump(Function() Date.Now > later)
+        Wait(1000)
     End Sub
 
     Protected ReadOnly Property EmulatorLog As String
@@ -160,6 +159,12 @@ Public MustInherit Class LauncherTest
             Application.DoEvents()
             Thread.Sleep(10)
         End While
+    End Sub
+
+    ''' <summary>Runs the message loop for that long.</summary>
+    Protected Shared Sub Wait(milliseconds As Integer)
+        Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
+        Pump(Function() Date.Now > until)
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
