@@ -193,7 +193,7 @@ Public Class ui
         Dim llavero As WudPictureBox = CType(sender, WudPictureBox)
         Dim identifier_string As String = CType(llavero.Tag, String)
         For Each element As String In games_list
-            If (element).Contains(identifier_string) Then
+            If (element).EndsWith("|" & identifier_string) Then
                 element = element.Replace("|" & identifier_string, "")
                 Dim game_launcher As New ProcessStartInfo
                 game_launcher.FileName = cemu_exe
@@ -244,7 +244,7 @@ Public Class ui
 
         Dim identifier_string As String = CType(llavero.Tag, String)
         For Each element As String In games_list
-            If (element).Contains(identifier_string) Then
+            If (element).EndsWith("|" & identifier_string) Then
                 element = element.Replace("|" & identifier_string, "")
                 game_title_lbl.Text = identifier_string
             End If
@@ -406,7 +406,7 @@ Public Class ui
         Dim img As GamePictureBox = CType(sender, GamePictureBox)
         Dim path_key As String = img.Tag
         For Each line As String In games_list
-            If (line).Contains(path_key) Then
+            If (line).EndsWith("|" & path_key) Then
                 line = line.Replace("|" & path_key, "")
 
                 Dim my_dirs() As String = IO.Directory.GetDirectories(line, "*", IO.SearchOption.AllDirectories)
@@ -486,7 +486,7 @@ Public Class ui
 
         Dim path_key As String = llavero.Tag
         For Each line As String In games_list
-            If (line).Contains(path_key) Then
+            If (line).EndsWith("|" & path_key) Then
                 line = line.Replace("|" & path_key, "")
 
                 Dim my_dirs() As String = IO.Directory.GetDirectories(line, "*", IO.SearchOption.AllDirectories)

@@ -29,6 +29,23 @@ Public Class LaunchTests
     End Sub
 
     <Fact>
+    Sub AGameWhoseNameIsPartOfAnothersIsHoveredAndStartedAlone()
+        AddDisc(Games, "Game.wud")
+        AddDisc(Games, "Game A Two.wud")
+        Dim game As String = AddGame(Games, "GameA", "0005000010101A00", "Game A")
+        Dim library = OpenLibrary(Emulator)
+        For number = 1 To 3
+            Dim name As String = library.Controls.Find("Game" & number, False).Single().Tag
+            Hover(library, number)
+            Assert.Equal(name, library.game_title_lbl.Text)
+            Dim expected As String = If(number = 3, Path.Combine(game, "code", "GameA.rpx"), Path.Combine(Games, name & ".wud"))
+            Assert.Equal({"-g", expected, "-f"}, Launch(library, number))
+            Assert.Single(Process.GetProcessesByName("cemu"))
+            KillEmulators()
+        Next
+    End Sub
+
+    <Fact>
     Sub EndingTheEmulatorBringsTheLibraryBackAndCountsThePlayTime()
         AddGame(Games, "GameA", "0005000010101A00", "Game A")
         Dim library = OpenLibrary(Emulator)
