@@ -603,6 +603,11 @@ Public Class ui
         Dim second_passed As String = Math.Truncate(difference.TotalSeconds)
         Dim stats_dir As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Game Stats\"
         Dim file_stats As String = stats_dir & game_id_boot & ".xml"
+        ' A game clicked before any hover has no stats file yet.
+        If Not File.Exists(file_stats) Then
+            Directory.CreateDirectory(stats_dir)
+            create_xml(file_stats, game_id_boot)
+        End If
         Dim total As Integer = read_xml(file_stats, "Stats", "Total_Time")
         total = total + second_passed
 

@@ -49,7 +49,7 @@ Public Class LaunchTests
     Sub EndingTheEmulatorBringsTheLibraryBackAndCountsThePlayTime()
         AddGame(Games, "GameA", "0005000010101A00", "Game A")
         Dim library = OpenLibrary(Emulator)
-        Hover(library, 1)
+        ' Clicked before any hover, so there is no stats file yet.
         Launch(library, 1)
         Assert.False(library.Visible)
         Threading.Thread.Sleep(1000)
