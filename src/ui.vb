@@ -464,6 +464,7 @@ Public Class ui
         End If
         If Pegi_pct.Image IsNot Nothing Then
             Pegi_pct.Image.Dispose()
+            Pegi_pct.Image = Nothing ' an age with no image of its own then shows none, not a disposed one
         End If
         Dim llavero As PictureBox = CType(sender, PictureBox)
 

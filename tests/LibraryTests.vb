@@ -95,12 +95,17 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
-    Sub PegiAgesMapToTheirImages()
+    Sub PegiAgesMapToTheirImagesAndOtherAgesToNone()
+        AddGame(Games, "GameA", "0005000010101A00", "Game A", pegi:="0")
         Dim library = OpenLibrary()
         For Each pair In {({"3", "PEGI_3"}), ({"7", "PEGI_7"}), ({"128", "PEGI_7"}), ({"12", "PEGI_12"}), ({"192", "PEGI_12"}), ({"16", "PEGI_16"}), ({"18", "PEGI_18"})}
             library.pegi_image(pair(0))
             Assert.True(SamePixel(library.Pegi_pct.Image, Wii_U_Launcher.My.Resources.ResourceManager.GetObject(pair(1))), pair(0))
         Next
+
+        ' Hovering a game whose age has no image drops the last game's image.
+        Hover(library, 1)
+        Assert.Null(library.Pegi_pct.Image)
     End Sub
 
     <Fact>
