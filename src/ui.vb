@@ -944,7 +944,7 @@ Public Class ui
                     sr.Close()
 
                     Dim ver_zcf = data1.Lines(0).ToString
-                    If ver_zcf > ver Then
+                    If New Version(ver_zcf) > New Version(ver) Then
                         chk_updt.ReportProgress(50, "Preparing for update")
 
                         Dim updater_patch = My.Settings.update_server & "WiiULauncher/Updater.zcf"

@@ -19,7 +19,7 @@ Public Class UpdateTests
     Sub NewerVersionStartsTheUpdaterAndExitsAndTheNextStartRemovesIt()
         Dim start = CopyProgram("/opt/emulator/cemu", Games)
         Dim updater As String = Path.Combine(start.WorkingDirectory, "updater.exe")
-        File.WriteAllText(Server.Latest, "1.9")
+        File.WriteAllText(Server.Latest, "1.10") ' after 1.9, as a number, not as text
         Using launcher = Process.Start(start)
             Assert.True(launcher.WaitForExit(30000))
             Assert.Equal(0, launcher.ExitCode)
