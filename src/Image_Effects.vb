@@ -1,8 +1,9 @@
 Public Class Image_Effects
     Public Shared Function crop(bmp, Left, Top, Width, Height)
-        Dim bmp2 As System.Drawing.Bitmap = bmp.Clone(New Rectangle(Left, Top, Width, Height), bmp.PixelFormat)
-        ' The cut region comes back at 20% of its size, so 400 x 300 becomes 80 x 60.
-        Return resample(bmp2)
+        Using bmp2 As System.Drawing.Bitmap = bmp.Clone(New Rectangle(Left, Top, Width, Height), bmp.PixelFormat)
+            ' The cut region comes back at 20% of its size, so 400 x 300 becomes 80 x 60.
+            Return resample(bmp2)
+        End Using
 
     End Function
 
@@ -26,6 +27,7 @@ Public Class Image_Effects
         Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(newImage)
 
         g.DrawImage(source, 0, 0, newImage.Width + 1, newImage.Height + 1)
+        g.Dispose()
         'use code from before to get the new bitmap
         Return newImage
     End Function

@@ -226,6 +226,7 @@ Public Class ui
 
         Dim llavero As WudPictureBox = CType(sender, WudPictureBox)
         Dim offsetSize As New Size(5, 5)
+        If cadre IsNot Nothing Then cadre.Dispose()
         cadre = New Panel()
         cadre.Size = llavero.Size + offsetSize
         cadre.BackColor = Color.AliceBlue
@@ -447,7 +448,8 @@ Public Class ui
         Try
             Process.Start(cemu_start)
         Catch ex As Exception
-            Debug.WriteLine(ex.Message)
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         Me.Hide()
         WindowState = FormWindowState.Minimized
@@ -468,6 +470,7 @@ Public Class ui
         End If
         Dim llavero As PictureBox = CType(sender, PictureBox)
 
+        If cadre IsNot Nothing Then cadre.Dispose()
         cadre = New Panel()
         Dim offsetSize As New Size(5, 5)
         cadre.Size = llavero.Size + offsetSize
