@@ -412,7 +412,7 @@ Public Class ui
 
                 Dim my_dirs() As String = IO.Directory.GetDirectories(line, "*", IO.SearchOption.AllDirectories)
                 For Each dirie As String In my_dirs
-                    If dirie.Contains("meta") Then
+                    If New DirectoryInfo(dirie).Name = "meta" Then
                         Dim xml_path_m = dirie & "\meta.xml"
                         Dim game_id_m As String = read_xml(xml_path_m, "menu", "title_id")
                         Dim game_boot_time As String = DateTime.Now.ToString()
