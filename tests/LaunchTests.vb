@@ -49,9 +49,7 @@ Public Class LaunchTests
     Sub AGameInAFolderUnderAMetaFolderStarts()
         Dim games As String = Path.Combine(Root, "metadata", "games")
         Dim game As String = AddGame(games, "GameA", "0005000010101A00", "Game A")
-        WriteConfig(Emulator, games)
-        Dim library = StartLauncher()
-        Pump(Function() Not library.Anim_start.Enabled)
+        Dim library = OpenLibrary(Emulator, games)
         Assert.Equal({"-g", Path.Combine(game, "code", "GameA.rpx"), "-f"}, Launch(library, 1))
     End Sub
 

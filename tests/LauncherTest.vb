@@ -64,9 +64,9 @@ Public MustInherit Class LauncherTest
         Return start
     End Function
 
-    ''' <summary>Starts the library on the games folder and waits for its fade-in to end.</summary>
-    Protected Function OpenLibrary(Optional emulator As String = "/opt/emulator/cemu") As Wii_U_Launcher.ui
-        WriteConfig(emulator, Games)
+    ''' <summary>Starts the library on the games folder (the test's own, unless given) and waits for its fade-in to end.</summary>
+    Protected Function OpenLibrary(Optional emulator As String = "/opt/emulator/cemu", Optional games As String = Nothing) As Wii_U_Launcher.ui
+        WriteConfig(emulator, If(games, Me.Games))
         Dim library = StartLauncher()
         Pump(Function() Not library.Anim_start.Enabled)
         Return library
