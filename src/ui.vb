@@ -72,13 +72,13 @@ Public Class ui
         Dim setting_file As String = appdata & "\config.zcf"
         Dim sr As StreamReader = New StreamReader(setting_file)
         ' We store all the liens of the config.zcf \
-        Dim data1 As New TextBox()
-        data1.Text = sr.ReadToEnd()
+        Dim lines As New TextBox()
+        lines.Text = sr.ReadToEnd()
         ' We close the reading file \
         sr.Close()
-        cemu_exe = data1.Lines(0).ToString
-        games_folder = data1.Lines(1).ToString
-        If data1.Lines.Count < 4 Then
+        cemu_exe = lines.Lines(0).ToString
+        games_folder = lines.Lines(1).ToString
+        If lines.Lines.Count < 4 Then
             Dim writer As New StreamWriter(setting_file)
             ' We create the simple config file
             Dim default_config As String = cemu_exe & nl & games_folder & nl & "fullscreen" & nl & "launch_normal"
@@ -86,7 +86,7 @@ Public Class ui
             writer.Close()
             load_settings()
         Else
-            If data1.Lines(3).ToString = "launch_fs" Then
+            If lines.Lines(3).ToString = "launch_fs" Then
                 Me.FormBorderStyle = FormBorderStyle.None
                 Me.WindowState = FormWindowState.Maximized
                 last_pos_y = Size.Height - 70
@@ -94,16 +94,16 @@ Public Class ui
             Else
                 ' Normal mode
             End If
-            fs_mode = data1.Lines(2).ToString
+            fs_mode = lines.Lines(2).ToString
             ' We store the launcher version in the version file
             Dim version_file As String = appdata & "\version.zcf"
             If Not IO.File.Exists(version_file) Then
-                Dim vf3 As New FileStream(version_file, FileMode.Create)
-                vf3.Close()
+                Dim version_stream As New FileStream(version_file, FileMode.Create)
+                version_stream.Close()
             End If
-            Dim writer3 As New StreamWriter(version_file)
-            writer3.Write(ver)
-            writer3.Close()
+            Dim version_writer As New StreamWriter(version_file)
+            version_writer.Write(ver)
+            version_writer.Close()
         End If
     End Sub
 
@@ -190,8 +190,8 @@ Public Class ui
     End Sub
 
     Private Sub WudClick(ByVal sender As Object, ByVal e As EventArgs)
-        Dim llavero As WudPictureBox = CType(sender, WudPictureBox)
-        Dim identifier_string As String = CType(llavero.Tag, String)
+        Dim game_box As WudPictureBox = CType(sender, WudPictureBox)
+        Dim identifier_string As String = CType(game_box.Tag, String)
         For Each element As String In games_list
             If (element).EndsWith("|" & identifier_string) Then
                 element = element.Replace("|" & identifier_string, "")
@@ -224,13 +224,13 @@ Public Class ui
         BackgroundImage = My.Resources.Fond
         infos_lbl.Text = "This type of backup does not support info extraction"
 
-        Dim llavero As WudPictureBox = CType(sender, WudPictureBox)
+        Dim game_box As WudPictureBox = CType(sender, WudPictureBox)
         Dim offsetSize As New Size(5, 5)
         If cadre IsNot Nothing Then cadre.Dispose()
         cadre = New Panel()
-        cadre.Size = llavero.Size + offsetSize
+        cadre.Size = game_box.Size + offsetSize
         cadre.BackColor = Color.AliceBlue
-        cadre.Location = llavero.Location - New Point(offsetSize.Width / 2, offsetSize.Height / 2)
+        cadre.Location = game_box.Location - New Point(offsetSize.Width / 2, offsetSize.Height / 2)
 
         Dim oBunifuElipse As New Bunifu.Framework.UI.BunifuElipse()
         oBunifuElipse.ApplyElipse(cadre, 3)
@@ -240,10 +240,10 @@ Public Class ui
         ' pointer would leave the icon and hover it again: create it now, while hidden.
         Dim cadre_handle As IntPtr = cadre.Handle
         cadre.BringToFront()
-        llavero.BringToFront()
+        game_box.BringToFront()
         cadre.Visible = True
 
-        Dim identifier_string As String = CType(llavero.Tag, String)
+        Dim identifier_string As String = CType(game_box.Tag, String)
         For Each element As String In games_list
             If (element).EndsWith("|" & identifier_string) Then
                 element = element.Replace("|" & identifier_string, "")
@@ -275,18 +275,18 @@ Public Class ui
 
         For Each game_folder_path In game_dirs
             Dim sub_dirs() As String = IO.Directory.GetDirectories(game_folder_path, "*", IO.SearchOption.AllDirectories)
-            For Each dirie In sub_dirs
-                If dirie.Contains("meta") Then
+            For Each sub_dir In sub_dirs
+                If sub_dir.Contains("meta") Then
                     Dim list_name As String
-                    Dim dnInfo As DirectoryInfo = New DirectoryInfo(dirie)
+                    Dim dnInfo As DirectoryInfo = New DirectoryInfo(sub_dir)
 
                     If dnInfo.Name = "meta" Then
-                        Dim xml_path = dirie & "\meta.xml"
+                        Dim xml_path = sub_dir & "\meta.xml"
                         list_name = read_name(xml_path)
                         games_list.Add(game_folder_path & "|" & list_name)
 
                         total_games += 1
-                        Dim MyBitMap_TGA As New System.Drawing.Bitmap(TargaImage.LoadTargaImage(dirie & "\iconTex.tga"))
+                        Dim MyBitMap_TGA As New System.Drawing.Bitmap(TargaImage.LoadTargaImage(sub_dir & "\iconTex.tga"))
 
                         Dim sdr As New GamePictureBox()
                         ' Give name
@@ -411,15 +411,15 @@ Public Class ui
                 line = line.Replace("|" & path_key, "")
 
                 Dim my_dirs() As String = IO.Directory.GetDirectories(line, "*", IO.SearchOption.AllDirectories)
-                For Each dirie As String In my_dirs
-                    If New DirectoryInfo(dirie).Name = "meta" Then
-                        Dim xml_path_m = dirie & "\meta.xml"
+                For Each sub_dir As String In my_dirs
+                    If New DirectoryInfo(sub_dir).Name = "meta" Then
+                        Dim xml_path_m = sub_dir & "\meta.xml"
                         Dim game_id_m As String = read_xml(xml_path_m, "menu", "title_id")
                         Dim game_boot_time As String = DateTime.Now.ToString()
                         begin_counting(game_id_m, game_boot_time)
                     End If
-                    If dirie.Contains("code") Then
-                        Dim exe_path As String() = IO.Directory.GetFiles(dirie, "*.rpx", IO.SearchOption.TopDirectoryOnly)
+                    If sub_dir.Contains("code") Then
+                        Dim exe_path As String() = IO.Directory.GetFiles(sub_dir, "*.rpx", IO.SearchOption.TopDirectoryOnly)
                         For Each path In exe_path
                             If fs_mode = "fullscreen" Then
                                 Dim launch_fs As String = "-g " & Chr(34) & path & Chr(34) & " -f"
@@ -468,14 +468,14 @@ Public Class ui
             Pegi_pct.Image.Dispose()
             Pegi_pct.Image = Nothing ' an age with no image of its own then shows none, not a disposed one
         End If
-        Dim llavero As PictureBox = CType(sender, PictureBox)
+        Dim game_box As PictureBox = CType(sender, PictureBox)
 
         If cadre IsNot Nothing Then cadre.Dispose()
         cadre = New Panel()
         Dim offsetSize As New Size(5, 5)
-        cadre.Size = llavero.Size + offsetSize
+        cadre.Size = game_box.Size + offsetSize
         cadre.BackColor = Color.Aqua
-        cadre.Location = llavero.Location - New Point(offsetSize.Width / 2, offsetSize.Height / 2)
+        cadre.Location = game_box.Location - New Point(offsetSize.Width / 2, offsetSize.Height / 2)
 
         Dim oBunifuElipse As New Bunifu.Framework.UI.BunifuElipse()
         oBunifuElipse.ApplyElipse(cadre, 3)
@@ -485,35 +485,35 @@ Public Class ui
         ' pointer would leave the icon and hover it again: create it now, while hidden.
         Dim cadre_handle As IntPtr = cadre.Handle
         cadre.BringToFront()
-        llavero.BringToFront()
+        game_box.BringToFront()
         cadre.Visible = True
 
-        Dim path_key As String = llavero.Tag
+        Dim path_key As String = game_box.Tag
         For Each line As String In games_list
             If (line).EndsWith("|" & path_key) Then
                 line = line.Replace("|" & path_key, "")
 
                 Dim my_dirs() As String = IO.Directory.GetDirectories(line, "*", IO.SearchOption.AllDirectories)
-                For Each dirie As String In my_dirs
+                For Each sub_dir As String In my_dirs
 
-                    If dirie.Contains("meta") Then
-                        Dim dnInfo As DirectoryInfo = New DirectoryInfo(dirie)
+                    If sub_dir.Contains("meta") Then
+                        Dim dnInfo As DirectoryInfo = New DirectoryInfo(sub_dir)
 
                         If dnInfo.Name = "meta" Then
 
-                            Dim game_id As String = read_xml(dirie & "\meta.xml", "menu", "title_id")
-                            setbackimage(game_id, dirie & "\bootTvTex.tga")
-                            Dim linex As String = path_key
-                            If linex.Contains(vbLf) Then
-                                linex = linex.Replace(vbLf, " ")
+                            Dim game_id As String = read_xml(sub_dir & "\meta.xml", "menu", "title_id")
+                            setbackimage(game_id, sub_dir & "\bootTvTex.tga")
+                            Dim title As String = path_key
+                            If title.Contains(vbLf) Then
+                                title = title.Replace(vbLf, " ")
 
                             End If
-                            game_title_lbl.Text = linex
+                            game_title_lbl.Text = title
 
                             center_title()
 
-                            Dim app_code As String = read_xml(dirie & "\meta.xml", "menu", "product_code")
-                            Dim pegi_check As String = read_xml(dirie & "\meta.xml", "menu", "pc_pegi_gen")
+                            Dim app_code As String = read_xml(sub_dir & "\meta.xml", "menu", "product_code")
+                            Dim pegi_check As String = read_xml(sub_dir & "\meta.xml", "menu", "pc_pegi_gen")
                             Try
                                 pegi_image(pegi_check)
                                 stats_read(game_id, app_code)
@@ -532,28 +532,25 @@ Public Class ui
     End Sub
     Sub setbackimage(ByVal game_id As String, ByVal image_path As String)
         ' Image.FromFile and Image.Save take no backslash path under Mono.
-        Dim my_user As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "Images", game_id) & IO.Path.DirectorySeparatorChar
-        If Not Directory.Exists(my_user) Then
-            Directory.CreateDirectory(my_user)
+        Dim images_dir As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "Images", game_id) & IO.Path.DirectorySeparatorChar
+        If Not Directory.Exists(images_dir) Then
+            Directory.CreateDirectory(images_dir)
 
         End If
-        Dim save_location As String = my_user & game_id & ".bmp"
-        Dim final_picture As String = my_user & save_location
+        Dim save_location As String = images_dir & game_id & ".bmp"
         If (IO.File.Exists(save_location)) Then
-            Dim llave123 As String = my_user & game_id & ".bmp"
-            Dim oboasa As String = my_user & "BLUR" & game_id & ".bmp"
-            Parent_panel.BackgroundImage = Image.FromFile(llave123)
-            Me.BackgroundImage = Image.FromFile(oboasa)
+            Dim blur_location As String = images_dir & "BLUR" & game_id & ".bmp"
+            Parent_panel.BackgroundImage = Image.FromFile(save_location)
+            Me.BackgroundImage = Image.FromFile(blur_location)
         Else
 
-            Dim llave As New System.Drawing.Bitmap(TargaImage.LoadTargaImage(image_path))
-            Parent_panel.BackgroundImage = llave
-            Dim blur_image As System.Drawing.Bitmap = Image_Effects.blur_filter(llave)
+            Dim background As New System.Drawing.Bitmap(TargaImage.LoadTargaImage(image_path))
+            Parent_panel.BackgroundImage = background
+            Dim blur_image As System.Drawing.Bitmap = Image_Effects.blur_filter(background)
             BackgroundImage = blur_image
-            Dim llave2 As String = my_user & game_id & ".bmp"
-            Dim oboasa2 As String = my_user & "BLUR" & game_id & ".bmp"
-            Parent_panel.BackgroundImage.Save(llave2, System.Drawing.Imaging.ImageFormat.Bmp)
-            Me.BackgroundImage.Save(oboasa2, System.Drawing.Imaging.ImageFormat.Bmp)
+            Dim blur_location As String = images_dir & "BLUR" & game_id & ".bmp"
+            Parent_panel.BackgroundImage.Save(save_location, System.Drawing.Imaging.ImageFormat.Bmp)
+            Me.BackgroundImage.Save(blur_location, System.Drawing.Imaging.ImageFormat.Bmp)
         End If
     End Sub
     Sub stats_read(ByVal game_id, ByVal app_code)
@@ -878,11 +875,11 @@ Public Class ui
     Sub a_btn()
         If current_selected < 1 Then Exit Sub
         If Not current_selected > total_wud Then
-            Dim myArrays As Control() = Controls.Find("Game" & current_selected, True)
-            WudClick(CType(myArrays(0), WudPictureBox), New EventArgs())
+            Dim found_boxes As Control() = Controls.Find("Game" & current_selected, True)
+            WudClick(CType(found_boxes(0), WudPictureBox), New EventArgs())
         ElseIf total_wud < current_selected < total_games Then
-            Dim mythArrays As Control() = Controls.Find("Game" & current_selected, True)
-            PictureBoxClick(CType(mythArrays(0), GamePictureBox), New EventArgs())
+            Dim found_boxes As Control() = Controls.Find("Game" & current_selected, True)
+            PictureBoxClick(CType(found_boxes(0), GamePictureBox), New EventArgs())
         End If
 
     End Sub
@@ -894,11 +891,11 @@ Public Class ui
             Me.Controls.Remove(cadre)
         End If
         If Not current_selected > total_wud Then
-            Dim myArrays As Control() = Controls.Find("Game" & current_selected, True)
-            WudMouse(CType(myArrays(0), WudPictureBox), New EventArgs())
+            Dim found_boxes As Control() = Controls.Find("Game" & current_selected, True)
+            WudMouse(CType(found_boxes(0), WudPictureBox), New EventArgs())
         ElseIf total_wud < current_selected < total_games Then
-            Dim mythArrays As Control() = Controls.Find("Game" & current_selected, True)
-            PictureBoxMouse(CType(mythArrays(0), GamePictureBox), New EventArgs())
+            Dim found_boxes As Control() = Controls.Find("Game" & current_selected, True)
+            PictureBoxMouse(CType(found_boxes(0), GamePictureBox), New EventArgs())
         End If
 
 
@@ -925,38 +922,36 @@ Public Class ui
 
     Private Sub chk_updt_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles chk_updt.DoWork
         Try
-            Using tmpua = New WebClient()
-                Using stream = tmpua.OpenRead(My.Settings.update_server)
+            Using client = New WebClient()
+                Using stream = client.OpenRead(My.Settings.update_server)
                     chk_updt.ReportProgress(0, "Checking for updates")
 
-                    Dim update_path = My.Settings.update_server & "WiiULauncher/Latest.zcf"
-                    Dim updatex_path = Application.StartupPath & "\update_info.zcf"
-                    If IO.File.Exists(updatex_path) Then
-                        IO.File.Delete(updatex_path)
+                    Dim latest_url = My.Settings.update_server & "WiiULauncher/Latest.zcf"
+                    Dim update_info_path = Application.StartupPath & "\update_info.zcf"
+                    If IO.File.Exists(update_info_path) Then
+                        IO.File.Delete(update_info_path)
                     End If
 
-                    My.Computer.Network.DownloadFile(update_path, updatex_path)
+                    My.Computer.Network.DownloadFile(latest_url, update_info_path)
 
-                    Dim version_vf As String = updatex_path
-
-                    Dim sr As StreamReader = New StreamReader(version_vf)
+                    Dim sr As StreamReader = New StreamReader(update_info_path)
                     ' We store all the liens of the config.zcf \
-                    Dim data1 As New TextBox()
-                    data1.Text = sr.ReadToEnd()
+                    Dim lines As New TextBox()
+                    lines.Text = sr.ReadToEnd()
                     ' We close the reading file \
                     sr.Close()
 
-                    Dim ver_zcf = data1.Lines(0).ToString
+                    Dim ver_zcf = lines.Lines(0).ToString
                     If New Version(ver_zcf) > New Version(ver) Then
                         chk_updt.ReportProgress(50, "Preparing for update")
 
-                        Dim updater_patch = My.Settings.update_server & "WiiULauncher/Updater.zcf"
-                        Dim updaterx_path = IO.Path.Combine(Application.StartupPath, "updater.exe") ' Process.Start takes no backslash path under Mono.
-                        If IO.File.Exists(updaterx_path) Then
-                            IO.File.Delete(updaterx_path)
+                        Dim updater_url = My.Settings.update_server & "WiiULauncher/Updater.zcf"
+                        Dim updater_path = IO.Path.Combine(Application.StartupPath, "updater.exe") ' Process.Start takes no backslash path under Mono.
+                        If IO.File.Exists(updater_path) Then
+                            IO.File.Delete(updater_path)
                         End If
-                        My.Computer.Network.DownloadFile(updater_patch, updaterx_path)
-                        System.Diagnostics.Process.Start(updaterx_path)
+                        My.Computer.Network.DownloadFile(updater_url, updater_path)
+                        System.Diagnostics.Process.Start(updater_path)
                         Application.Exit()
                     Else
                         chk_updt.ReportProgress(0, "Adfly support here :D")
