@@ -16,7 +16,7 @@ Public Class F_launch
         End If
     End Sub
 
-    Private Sub Settings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub F_launch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.create_config()
     End Sub
 
@@ -39,7 +39,7 @@ Public Class F_launch
         End If
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles save_btn.Click
+    Private Sub save_btn_Click(sender As Object, e As EventArgs) Handles save_btn.Click
         Dim local_app_data As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
         ' Same path create_config checks, so later runs skip setup.
         Dim cfg_file As String = local_app_data & "\config.zcf"

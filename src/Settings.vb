@@ -6,10 +6,10 @@ Public Class Settings
 
     Private Sub Settings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The file must exist and hold at least four lines, or loading throws.
-        Dim settings_string As New StreamReader(config_file)
+        Dim reader As New StreamReader(config_file)
         Dim lines As New TextBox
-        lines.Text = settings_string.ReadToEnd
-        settings_string.Close()
+        lines.Text = reader.ReadToEnd
+        reader.Close()
 
         ' Line order is path, games folder, display mode, launch mode, the same order
         ' save_settings writes.
@@ -66,9 +66,9 @@ Public Class Settings
             launch_mode = "launch_normal"
         End If
         ' Keep this order in step with Settings_Load, which reads fields by line index.
-        Dim cefu_string As String = c_path.Text + vbNewLine + g_dir.Text + vbNewLine + display_mode + vbNewLine + launch_mode
+        Dim config_string As String = c_path.Text + vbNewLine + g_dir.Text + vbNewLine + display_mode + vbNewLine + launch_mode
         Dim stream As New StreamWriter(config_file)
-        stream.Write(cefu_string)
+        stream.Write(config_string)
         stream.Close()
         ui.Close()
         ' Restarting lets the app start again with the saved values.
@@ -79,7 +79,7 @@ Public Class Settings
 
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles save_btn.Click
+    Private Sub save_btn_Click(sender As Object, e As EventArgs) Handles save_btn.Click
         save_settings()
     End Sub
 End Class

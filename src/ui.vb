@@ -37,7 +37,7 @@ Public Class ui
     Dim total_wud As Integer ' Total of WUD games
     Dim current_selected As Integer = 0 ' Current selected box
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ui_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DoubleBuffered = True ' Enable double buffering
         Text = Text & " " & ver
 
@@ -749,7 +749,7 @@ Public Class ui
         End If
     End Sub
 
-    Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Support_lb.Click
+    Private Sub Support_lb_Click(sender As Object, e As EventArgs) Handles Support_lb.Click
         Process.Start("https://launcher-support.example/")
     End Sub
 
@@ -841,7 +841,7 @@ Public Class ui
         If current_selected + row_games < total_games + 1 Then
             current_selected += row_games
 
-            Mouse_X(current_selected)
+            hover_selected(current_selected)
             Vibration.Start()
         End If
 
@@ -850,7 +850,7 @@ Public Class ui
         If current_selected - row_games >= 1 Then
             current_selected -= row_games
 
-            Mouse_X(current_selected)
+            hover_selected(current_selected)
             Vibration.Start()
         End If
 
@@ -859,7 +859,7 @@ Public Class ui
         If current_selected < total_games Then
 
             current_selected += 1
-            Mouse_X(current_selected)
+            hover_selected(current_selected)
             Vibration.Start()
         End If
 
@@ -867,7 +867,7 @@ Public Class ui
     Sub d_left()
         If current_selected > 1 Then
             current_selected -= 1
-            Mouse_X(current_selected)
+            hover_selected(current_selected)
             Vibration.Start()
         End If
 
@@ -884,7 +884,7 @@ Public Class ui
 
     End Sub
 
-    Sub Mouse_X(ByVal index As Integer)
+    Sub hover_selected(ByVal index As Integer)
 
         If Me.Controls.Contains(cadre) Then
             cadre.Visible = False
