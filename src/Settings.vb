@@ -13,9 +13,9 @@ Public Class Settings
 
         ' Line order is path, games folder, display mode, launch mode, the same order
         ' save_settings writes.
-        c_path.Text = lines.Lines(0).ToString
-        g_dir.Text = lines.Lines(1).ToString
-        Dim display_mode As String = lines.Lines(2).ToString
+        c_path.Text = lines.Lines(0)
+        g_dir.Text = lines.Lines(1)
+        Dim display_mode As String = lines.Lines(2)
         ' Any value other than "fullscreen" counts as windowed.
         If display_mode = "fullscreen" Then
             fs_mode.Checked = True
@@ -23,7 +23,7 @@ Public Class Settings
             fs_mode.Checked = False
         End If
 
-        Dim launch_mode As String = lines.Lines(3).ToString
+        Dim launch_mode As String = lines.Lines(3)
         ' Any value other than "launch_normal" turns launcher fullscreen on.
         If launch_mode = "launch_normal" Then
             fs_launcher.Checked = False

@@ -76,8 +76,8 @@ Public Class ui
         lines.Text = sr.ReadToEnd()
         ' We close the reading file \
         sr.Close()
-        cemu_exe = lines.Lines(0).ToString
-        games_folder = lines.Lines(1).ToString
+        cemu_exe = lines.Lines(0)
+        games_folder = lines.Lines(1)
         If lines.Lines.Count < 4 Then
             Dim writer As New StreamWriter(setting_file)
             ' We create the simple config file
@@ -86,7 +86,7 @@ Public Class ui
             writer.Close()
             load_settings()
         Else
-            If lines.Lines(3).ToString = "launch_fs" Then
+            If lines.Lines(3) = "launch_fs" Then
                 Me.FormBorderStyle = FormBorderStyle.None
                 Me.WindowState = FormWindowState.Maximized
                 last_pos_y = Size.Height - 70
@@ -94,7 +94,7 @@ Public Class ui
             Else
                 ' Normal mode
             End If
-            fs_mode = lines.Lines(2).ToString
+            fs_mode = lines.Lines(2)
             ' We store the launcher version in the version file
             Dim version_file As String = appdata & "\version.zcf"
             If Not IO.File.Exists(version_file) Then
@@ -941,7 +941,7 @@ Public Class ui
                     ' We close the reading file \
                     sr.Close()
 
-                    Dim ver_zcf = lines.Lines(0).ToString
+                    Dim ver_zcf = lines.Lines(0)
                     If New Version(ver_zcf) > New Version(ver) Then
                         chk_updt.ReportProgress(50, "Preparing for update")
 
